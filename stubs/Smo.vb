@@ -37,11 +37,6 @@ Namespace Microsoft.SqlServer.Management.Smo
     End Class
 
     Public Class Database
-        Public ReadOnly Property Name As String
-
-        Public Sub New(ByVal name As String)
-            Me.Name = name
-        End Sub
     End Class
 
     Public Class Server
@@ -51,7 +46,7 @@ Namespace Microsoft.SqlServer.Management.Smo
         ''' <summary>The database of that name, or Nothing where the server has none.</summary>
         Public ReadOnly Property Databases(ByVal name As String) As Database
             Get
-                If File.Exists(DatabaseFile(name)) Then Return New Database(name)
+                If File.Exists(DatabaseFile(name)) Then Return New Database()
                 Return Nothing
             End Get
         End Property
@@ -67,11 +62,10 @@ Namespace Microsoft.SqlServer.Management.Smo
 
     Public Class BackupDeviceItem
         Public ReadOnly Property Name As String
-        Public ReadOnly Property DeviceType As DeviceType
 
+        ''' <summary>The device is the file of that name: File is the only type stood in for.</summary>
         Public Sub New(ByVal name As String, ByVal deviceType As DeviceType)
             Me.Name = name
-            Me.DeviceType = deviceType
         End Sub
     End Class
 

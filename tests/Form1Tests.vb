@@ -1,14 +1,21 @@
 ' Drives Form1 as a user does, in a new working folder for each test, where the stand-in
 ' SQL Server keeps its databases. The tests share one class, so they never run in parallel.
 Public Class Form1Tests
-    Private ReadOnly _Form As Form1
+    Implements IDisposable
+
+    Private ReadOnly _Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Private ReadOnly _Form As New Form1()
 
     Public Sub New()
-        Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Directory.CreateDirectory(dir)
-        Environment.CurrentDirectory = dir
-        _Form = New Form1()
+        Directory.CreateDirectory(_Folder)
+        Environment.CurrentDirectory = _Folder
         _Form.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _Form.Dispose()
+        Environment.CurrentDirectory = Path.GetTempPath()
+        Directory.Delete(_Folder, True)
     End Sub
 
     Private Function Find(Of T As Control)(ByVal name As String) As T
@@ -44,7 +51,6 @@ Public Class Form1Tests
         Assert.Equal(100, Find(Of ProgressBar)("prgProgress").Value)
         Find(Of Button)("Button1").PerformClick()
         Assert.Equal(data, File.ReadAllBytes("c:\temp\StrataFrameSample_1.bak"))
-        _Form.Dispose()
     End Sub
 
     <Fact>
@@ -56,7 +62,6 @@ Public Class Form1Tests
         Assert.Equal("Restore completed...", Find(Of Control)("lblMsg").Text)
         RestoreFrom("second.bak")
         Assert.Equal(New Byte() {4, 5, 6, 7}, File.ReadAllBytes("StrataFrameSample.mdf"))
-        _Form.Dispose()
     End Sub
 
     <Fact>
@@ -65,6 +70,5 @@ Public Class Form1Tests
         RestoreFrom(Nothing)
         Assert.Equal(New Byte() {1, 2, 3}, File.ReadAllBytes("StrataFrameSample.mdf"))
         Assert.Equal("...", Find(Of Control)("lblMsg").Text)
-        _Form.Dispose()
     End Sub
 End Class
