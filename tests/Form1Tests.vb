@@ -22,19 +22,27 @@ Public Class Form1Tests
         Return CType(_Form.Controls.Find(name, True)(0), T)
     End Function
 
-    ''' <summary>Clicks Perform Restore and answers its file dialog with the file, or cancels it.</summary>
+    ''' <summary>
+    ''' Clicks Perform Restore and answers its file dialog with the file, or cancels it. Like a user,
+    ''' it enters the folder first: Mono's dialog refuses a full path while it shows a folder that
+    ''' does not exist, such as a missing Desktop that it remembers in ~/.mono/mwf_config.
+    ''' </summary>
     Private Sub RestoreFrom(ByVal fileName As String)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
                 timer.Stop()
                 Dim dialog As Form = Application.OpenForms(Application.OpenForms.Count - 1)
-                Dim buttonText As String = "Cancel"
-                If fileName IsNot Nothing Then
-                    dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = Path.GetFullPath(fileName)
-                    buttonText = "Open"
+                Dim click = Sub(buttonText As String) dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = buttonText).PerformClick()
+                If fileName Is Nothing Then
+                    click("Cancel")
+                    Return
                 End If
-                dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = buttonText).PerformClick()
+                Dim nameBox As ComboBox = dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                nameBox.Text = _Folder
+                click("Open")
+                nameBox.Text = fileName
+                click("Open")
             End Sub
         timer.Start()
         Find(Of Button)("Button2").PerformClick()
