@@ -116,11 +116,10 @@ Namespace Microsoft.SqlServer.Management.Smo
         Public Property LogTruncation As BackupTruncateLogType
 
         Public Sub SqlBackup(ByVal srv As Server)
-            Dim source As String = srv.DatabaseFile(Database)
-            If Not File.Exists(source) Then
+            If srv.Databases(Database) Is Nothing Then
                 Throw New InvalidOperationException("Backup failed: database '" & Database & "' does not exist.")
             End If
-            CopyInSteps(source, Devices(0).Name)
+            CopyInSteps(srv.DatabaseFile(Database), Devices(0).Name)
         End Sub
     End Class
 
